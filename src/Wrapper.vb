@@ -97,7 +97,9 @@ Public Class Wrapper
 
         'Get the decompressed bytes
         ReDim Output(1020)
-        Unzipsream.Read(Output, 0, 1020)
+        Do While Unzipsream.Read(Output, Unzipsream.SizeUncompressed, 1020) > 0
+            ReDim Preserve Output(Unzipsream.SizeUncompressed + 1020)
+        Loop
 
         'Close the read stream
         Dim BufferLimit As Integer = Unzipsream.SizeUncompressed - 1

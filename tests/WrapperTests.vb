@@ -25,7 +25,7 @@ Public Class WrapperTests
 
     <Fact>
     Sub CompressAndDeCompress()
-        Dim Text() As Byte = Encoding.ASCII.GetBytes(New String("a"c, 300))
+        Dim Text() As Byte = Encoding.ASCII.GetBytes(New String("a"c, 3000))
         Dim Buffer() As Byte = Text
         Call New Wrapper().Compress(Buffer)
         Assert.True(Buffer.Length < Text.Length)
