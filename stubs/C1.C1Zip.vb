@@ -30,16 +30,10 @@ Namespace C1.C1Zip
             Unzip = New DeflateStream(stream, CompressionMode.Decompress)
         End Sub
 
-        'Read until count bytes are given or the data ends
         Public Function Read(ByVal buffer() As Byte, ByVal offset As Integer, ByVal count As Integer) As Integer
-            Dim Total As Integer = 0
-            Dim Got As Integer = -1
-            Do While Total < count And Got <> 0
-                Got = Unzip.Read(buffer, offset + Total, count - Total)
-                Total += Got
-            Loop
-            Size += Total
-            Return Total
+            Dim Got As Integer = Unzip.Read(buffer, offset, count)
+            Size += Got
+            Return Got
         End Function
 
         'Uncompressed bytes given so far
