@@ -69,13 +69,13 @@ Public Class Wrapper
         Dim Memory As New MemoryStream()
 
         'Create the zip stream object
-        Dim Zipsream = New C1ZStreamWriter(Memory)
+        Dim ZipStream = New C1ZStreamWriter(Memory)
 
         'Write the compressed bytes
-        Zipsream.Write(buffer, 0, buffer.Length)
+        ZipStream.Write(buffer, 0, buffer.Length)
 
         'Close the write stream
-        Zipsream.Close()
+        ZipStream.Close()
 
         'Get the compressed bytes to the buffer
         buffer = Memory.ToArray()
@@ -90,20 +90,20 @@ Public Class Wrapper
         Dim Memory = New MemoryStream(buffer)
 
         'Create the zip stream object
-        Dim Unzipsream = New C1ZStreamReader(Memory)
+        Dim UnzipStream = New C1ZStreamReader(Memory)
 
         'Declare the output bytes
         Dim Output() As Byte
 
         'Get the decompressed bytes
         ReDim Output(1020)
-        Do While Unzipsream.Read(Output, Unzipsream.SizeUncompressed, 1020) > 0
-            ReDim Preserve Output(Unzipsream.SizeUncompressed + 1020)
+        Do While UnzipStream.Read(Output, UnzipStream.SizeUncompressed, 1020) > 0
+            ReDim Preserve Output(UnzipStream.SizeUncompressed + 1020)
         Loop
 
         'Close the read stream
-        Dim BufferLimit As Integer = Unzipsream.SizeUncompressed - 1
-        Unzipsream.Close()
+        Dim BufferLimit As Integer = UnzipStream.SizeUncompressed - 1
+        UnzipStream.Close()
 
         'Get the decompressed bytes to the original buffer
         ReDim buffer(BufferLimit)
